@@ -236,7 +236,7 @@ Public Class MainForm
     'レス番号のリストを作る
     Private Sub makeResList(ByRef list() As Integer, ByVal txt As String)
         'テキストボックスから読んだ文字の改行を取る
-        txt = Replace(txt, vbNewLine, " ")
+        txt = Replace(txt, Environment.NewLine, " ")
         '半角スペース単位で分割
         Dim strA() As String
         strA = Split(txt, " ")
@@ -318,7 +318,7 @@ Public Class MainForm
         name1 = Replace(name1, "<b>", "")
         'スレッドリスト用のマスを作っているよう
         OutputListBox.Text = "|" + bgColor + "[[" + titleStr + "]]|" + date1 + "|" + date1000 _
-            + "|" + name1 + "|" + Replace(Comment3Box.Text, vbNewLine, "&br;") + "|"
+            + "|" + name1 + "|" + Replace(Comment3Box.Text, Environment.NewLine, "&br;") + "|"
         '文字を置換する
         '>の文字を&gt;から戻し
         dat = Replace(dat, "&gt;", ">")

@@ -169,6 +169,15 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Public Sub NumbersAndCommentTypedOnePerLineAreRead()
+        WriteDat()
+        Dim nl = Environment.NewLine
+        Execute("5" & nl & "25", "18" & nl & "38", "aa" & nl & "bb")
+        Assert.Equal(Usual("5 17 25 37 ", 4), Picked())
+        Assert.EndsWith("|aa&br;bb|", Box("OutputListBox").Text)
+    End Sub
+
+    <Fact>
     Public Sub BlockPicksTheSecondLongestOrTheOnlyPostLeft()
         WriteDat()
         Execute(unwanted:="10 11 12 14 15 16 17 18 19 20 21 22 23 24 25 26 27 28 29")
