@@ -145,7 +145,8 @@ Public Class MainForm
                 If Not OnlyCheckBox.Checked Then
                     forceFlag = False
                     Dim checkCount As Integer
-                    For checkCount = 0 To 9
+                    ' Blocks run 1-9, 10-19, 20-29...: look no further than this block's last line.
+                    For checkCount = 0 To 9 - gyou Mod 10
                         If (isInclude(useRes, checkCount + gyou) And (checkCount + kaisuu) <> 0) Then
                             forceFlag = True
                             Exit For

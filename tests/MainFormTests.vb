@@ -185,10 +185,10 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub WantedPostIsKeptWhenAlsoUnwantedOrLinked()
+    Public Sub WantedPostIsKeptWhenAlsoUnwantedOrLinkedAndRulesOnlyItsOwnBlock()
         WriteDat(New Dictionary(Of Integer, String) From {{35, " ttp://example.invalid/"}})
-        Execute("25 35", "25")
-        Assert.Equal(Usual("8 18 25 35 ", 4), Picked())
+        Execute("10 25 35", "25")
+        Assert.Equal(Usual("8 10 25 35 ", 4), Picked())
     End Sub
 
     <Fact>
