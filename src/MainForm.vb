@@ -132,107 +132,110 @@ Public Class MainForm
 
         'datの受け取り、datの行カウンタ、選択レス番号
         Dim dat As New System.IO.StreamReader(pathBox.Text + "\" + url.ToString + ".dat", System.Text.Encoding.GetEncoding("shift_jis"))
-        Dim gyou As Integer = 1
-        Dim kaisuu As Integer = 0
-        Dim sortCounter As Integer = 0
+        Try
+            Dim gyou As Integer = 1
+            Dim kaisuu As Integer = 0
+            Dim sortCounter As Integer = 0
 
 
-        'スキャン開始
-        While dat.Peek > -1
-            'カウンタが０の時に、読むか読まないかフラグ判断とソート用値クリア
-            If sortCounter = 0 Then
-                '優先たてのみ？
-                If Not OnlyCheckBox.Checked Then
-                    forceFlag = False
-                    Dim checkCount As Integer
-                    ' Blocks run 1-9, 10-19, 20-29...: look no further than this block's last line.
-                    For checkCount = 0 To 9 - gyou Mod 10
-                        If (isInclude(useRes, checkCount + gyou) And (checkCount + kaisuu) <> 0) Then
-                            forceFlag = True
-                            Exit For
-                        End If
-                    Next
-                Else
-                    forceFlag = True
-                End If
-                Dim cnt As Integer
-                For cnt = 0 To 9
-                    'オーダークリア
-                    resLen(cnt) = -1
-                    'ログ行番号クリア
-                    resLogNum(cnt) = -1
-                Next
-                If kaisuu = 0 Then
-                    sortCounter = 1
-                Else
-                    sortCounter = 0
-                End If
-                '1行読み込み
-            End If
-            Dim strB As String = dat.ReadLine
-            If (gyou <> 1) And (gyou <> 1000) Then
-                ' Each dat line needs at least four "<>" fields, with the body at index 3, or this
-                ' throws.
-                Dim strC() As String = Split(strB, "<>")
-                'リンク文字列を除去
-                strC(3) = removeRef(strC(3))
-                If checkLog(strC(3), gyou) Then
-                    resLen(sortCounter) = Len(strC(3))
-                    resLogNum(sortCounter) = gyou
-                End If
-            End If
-            Dim lm As Integer = -1
-            Dim selectLm As Integer = -1
-            Dim ln As Integer
-            Dim sn As Integer
-            ' A last block shorter than ten lines never reaches this point and adds nothing.
-            If sortCounter = 9 Then
-                If Not forceFlag Then
+            'スキャン開始
+            While dat.Peek > -1
+                'カウンタが０の時に、読むか読まないかフラグ判断とソート用値クリア
+                If sortCounter = 0 Then
+                    '優先たてのみ？
+                    If Not OnlyCheckBox.Checked Then
+                        forceFlag = False
+                        Dim checkCount As Integer
+                        ' Blocks run 1-9, 10-19, 20-29...: look no further than this block's last line.
+                        For checkCount = 0 To 9 - gyou Mod 10
+                            If (isInclude(useRes, checkCount + gyou) And (checkCount + kaisuu) <> 0) Then
+                                forceFlag = True
+                                Exit For
+                            End If
+                        Next
+                    Else
+                        forceFlag = True
+                    End If
                     Dim cnt As Integer
                     For cnt = 0 To 9
-                        'ところどころでみられる-1ってのはデフォルトの値、つーか初期化の値。
-                        If lm < resLen(cnt) Then
-                            selectLm = lm
-                            sn = ln
-                            lm = resLen(cnt)
-                            ln = cnt
+                        'オーダークリア
+                        resLen(cnt) = -1
+                        'ログ行番号クリア
+                        resLogNum(cnt) = -1
+                    Next
+                    If kaisuu = 0 Then
+                        sortCounter = 1
+                    Else
+                        sortCounter = 0
+                    End If
+                    '1行読み込み
+                End If
+                Dim strB As String = dat.ReadLine
+                If (gyou <> 1) And (gyou <> 1000) Then
+                    ' Each dat line needs at least four "<>" fields, with the body at index 3, or this
+                    ' throws.
+                    Dim strC() As String = Split(strB, "<>")
+                    'リンク文字列を除去
+                    strC(3) = removeRef(strC(3))
+                    If checkLog(strC(3), gyou) Then
+                        resLen(sortCounter) = Len(strC(3))
+                        resLogNum(sortCounter) = gyou
+                    End If
+                End If
+                Dim lm As Integer = -1
+                Dim selectLm As Integer = -1
+                Dim ln As Integer
+                Dim sn As Integer
+                ' A last block shorter than ten lines never reaches this point and adds nothing.
+                If sortCounter = 9 Then
+                    If Not forceFlag Then
+                        Dim cnt As Integer
+                        For cnt = 0 To 9
+                            'ところどころでみられる-1ってのはデフォルトの値、つーか初期化の値。
+                            If lm < resLen(cnt) Then
+                                selectLm = lm
+                                sn = ln
+                                lm = resLen(cnt)
+                                ln = cnt
+                            Else
+                                If selectLm < resLen(cnt) Then
+                                    selectLm = resLen(cnt)
+                                    sn = cnt
+                                End If
+                            End If
+                        Next
+                        'selectlmがデフォルトじゃないとき
+                        If selectLm > -1 Then
+                            addLog(num, resLogNum(sn))
                         Else
-                            If selectLm < resLen(cnt) Then
-                                selectLm = resLen(cnt)
-                                sn = cnt
+                            'lmがデフォルトじゃないとき
+                            If lm > -1 Then
+                                addLog(num, resLogNum(ln))
                             End If
                         End If
-                    Next
-                    'selectlmがデフォルトじゃないとき
-                    If selectLm > -1 Then
-                        addLog(num, resLogNum(sn))
                     Else
-                        'lmがデフォルトじゃないとき
-                        If lm > -1 Then
-                            addLog(num, resLogNum(ln))
-                        End If
+                        ' checkLog kept only wanted posts in a forced block, so all of them are added
+                        ' here. Zero-length bodies are skipped here, though an unforced block may pick
+                        ' one.
+                        Dim cnt As Integer
+                        For cnt = 0 To 9
+                            If (resLen(cnt) <> -1) And (resLen(cnt) <> 0) Then
+                                addLog(num, resLogNum(cnt))
+                            End If
+                        Next
                     End If
+                    'カウンタをゼロに
+                    sortCounter = 0
                 Else
-                    ' checkLog kept only wanted posts in a forced block, so all of them are added
-                    ' here. Zero-length bodies are skipped here, though an unforced block may pick
-                    ' one.
-                    Dim cnt As Integer
-                    For cnt = 0 To 9
-                        If (resLen(cnt) <> -1) And (resLen(cnt) <> 0) Then
-                            addLog(num, resLogNum(cnt))
-                        End If
-                    Next
+                    sortCounter = sortCounter + 1
                 End If
-                'カウンタをゼロに
-                sortCounter = 0
-            Else
-                sortCounter = sortCounter + 1
-            End If
-            kaisuu = kaisuu + 1
-            gyou = gyou + 1
-        End While
-        '....閉じる
-        dat.Close()
+                kaisuu = kaisuu + 1
+                gyou = gyou + 1
+            End While
+        Finally
+            '....閉じる
+            dat.Close()
+        End Try
     End Sub
     'レス番号のリストを作る
     Private Sub makeResList(ByRef list() As Integer, ByVal txt As String)
@@ -273,34 +276,37 @@ Public Class MainForm
         url = CInt(strA(UBound(strA) - 1))
         'datを受け取り
         Dim f As New System.IO.StreamReader(pathBox.Text + "\" + url.ToString + ".dat", System.Text.Encoding.GetEncoding("shift_jis"))
-        'まずは1行カウンタ
-        cnt1 = 1
-        While f.Peek > -1
-            '一行ずつ読んで　該当部分だけString型のdat変数へ
-            lineData = f.ReadLine
-            ' This is a membership test, so posts come out in file order and a number listed twice
-            ' appears once.
-            If isInclude(resNum, cnt1) Then
-                strA = Split(lineData, "<>")
-                ' The first character of the body is dropped. date1 and date1000 lose their last
-                ' two characters, which throws if the field is shorter than two.
-                dat = dat + ":" + cnt1.ToString + ". &aa2(#008000){" + strA(0) + "} " + strA(2) _
-                    + "|&aa2(c){" + strA(3).Substring(1, strA(3).Length - 1) + "&br()}" + vbNewLine
-                'スレッドリスト用に必要なものだけ抽出
-                If cnt1 = 1 Then
-                    titleStr = strA(4)
-                    name1 = strA(0)
-                    date1 = strA(2).Substring(0, strA(2).Length - 2)
-                ElseIf cnt1 = 1000 Then
-                    date1000 = strA(2).Substring(0, strA(2).Length - 2)
+        Try
+            'まずは1行カウンタ
+            cnt1 = 1
+            While f.Peek > -1
+                '一行ずつ読んで　該当部分だけString型のdat変数へ
+                lineData = f.ReadLine
+                ' This is a membership test, so posts come out in file order and a number listed twice
+                ' appears once.
+                If isInclude(resNum, cnt1) Then
+                    strA = Split(lineData, "<>")
+                    ' The first character of the body is dropped. date1 and date1000 lose their last
+                    ' two characters, which throws if the field is shorter than two.
+                    dat = dat + ":" + cnt1.ToString + ". &aa2(#008000){" + strA(0) + "} " + strA(2) _
+                        + "|&aa2(c){" + strA(3).Substring(1, strA(3).Length - 1) + "&br()}" + vbNewLine
+                    'スレッドリスト用に必要なものだけ抽出
+                    If cnt1 = 1 Then
+                        titleStr = strA(4)
+                        name1 = strA(0)
+                        date1 = strA(2).Substring(0, strA(2).Length - 2)
+                    ElseIf cnt1 = 1000 Then
+                        date1000 = strA(2).Substring(0, strA(2).Length - 2)
+                    End If
+                    '抽出レス数をカウント
+                    cnt2 = cnt2 + 1
                 End If
-                '抽出レス数をカウント
-                cnt2 = cnt2 + 1
-            End If
-            '行カウントを上げる
-            cnt1 = cnt1 + 1
-        End While
-        f.Close()
+                '行カウントを上げる
+                cnt1 = cnt1 + 1
+            End While
+        Finally
+            f.Close()
+        End Try
         'スレッドリストの背景色を設定している
         Dim bgColor As String
         ' And binds tighter than Or. The row is pink when both boxes are filled or the only-wanted
