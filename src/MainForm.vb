@@ -128,10 +128,10 @@ Public Class MainForm
         Dim strA() As String = Split(AddressBox.Text, "/")
         ' The thread number is the second-to-last "/" segment, so the address must end in "/",
         ' e.g. ".../1234567890/". CInt throws on a non-number or a value beyond Integer range.
-        Dim url As Integer = CInt(strA(UBound(strA) - 1))
+        Dim threadNum As Integer = CInt(strA(UBound(strA) - 1))
 
         'datの受け取り、datの行カウンタ、選択レス番号
-        Dim dat As New System.IO.StreamReader(pathBox.Text + "\" + url.ToString + ".dat", System.Text.Encoding.GetEncoding("shift_jis"))
+        Dim dat As New System.IO.StreamReader(pathBox.Text + "\" + threadNum.ToString + ".dat", System.Text.Encoding.GetEncoding("shift_jis"))
         Try
             Dim gyou As Integer = 1
             Dim kaisuu As Integer = 0
@@ -259,7 +259,7 @@ Public Class MainForm
         Dim strA() As String
         Dim cnt1 As Integer
         Dim dat, lineData As String
-        Dim cnt2, url As Integer
+        Dim cnt2, threadNum As Integer
         '選択行の管理番号
         Dim resNum(logMax) As Integer
 
@@ -273,9 +273,9 @@ Public Class MainForm
         addLog(resNum, 1000)
         'スレッドのURLからスレッド番号を数字で抽出
         strA = Split(AddressBox.Text, "/")
-        url = CInt(strA(UBound(strA) - 1))
+        threadNum = CInt(strA(UBound(strA) - 1))
         'datを受け取り
-        Dim f As New System.IO.StreamReader(pathBox.Text + "\" + url.ToString + ".dat", System.Text.Encoding.GetEncoding("shift_jis"))
+        Dim f As New System.IO.StreamReader(pathBox.Text + "\" + threadNum.ToString + ".dat", System.Text.Encoding.GetEncoding("shift_jis"))
         Try
             'まずは1行カウンタ
             cnt1 = 1
