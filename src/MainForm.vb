@@ -27,9 +27,9 @@ Public Class MainForm
             pathBox.Text = FolderBrowserDialog1.SelectedPath
             ' The ini file is relative to the current directory and uses Shift_JIS, matching the
             ' reader in New.
-            Dim str As New System.IO.StreamWriter("imakita100.ini", False, System.Text.Encoding.GetEncoding("shift_jis"))
-            str.WriteLine(Me.pathBox.Text)
-            str.Close()
+            Dim iniWriter As New System.IO.StreamWriter("imakita100.ini", False, System.Text.Encoding.GetEncoding("shift_jis"))
+            iniWriter.WriteLine(Me.pathBox.Text)
+            iniWriter.Close()
         End If
     End Sub
 
@@ -42,13 +42,9 @@ Public Class MainForm
 
         'InitializeComponent() 呼び出しの後で初期化を追加します。
         If System.IO.File.Exists("imakita100.ini") = True Then
-            Dim stR As System.IO.StreamReader
-            stR = New System.IO.StreamReader("imakita100.ini", System.Text.Encoding.GetEncoding("shift_jis"))
-            If Nothing Is stR Then
-            Else
-                pathBox.Text = stR.ReadLine
-                stR.Close()
-            End If
+            Dim iniReader As New System.IO.StreamReader("imakita100.ini", System.Text.Encoding.GetEncoding("shift_jis"))
+            pathBox.Text = iniReader.ReadLine
+            iniReader.Close()
         End If
         ' With no saved path the folder dialog opens before the form appears. If it is cancelled,
         ' the execute button stays disabled.
