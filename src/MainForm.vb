@@ -253,9 +253,9 @@ Public Class MainForm
         '初期定義
         Const logMax As Integer = 0
         Dim strA() As String
-        Dim cnt1 As Integer
+        Dim lineNum As Integer
         Dim dat, lineData As String
-        Dim cnt2, threadNum As Integer
+        Dim resCount, threadNum As Integer
         '選択行の管理番号
         Dim resNum(logMax) As Integer
 
@@ -274,31 +274,31 @@ Public Class MainForm
         Dim f As New System.IO.StreamReader(pathBox.Text + "\" + threadNum.ToString + ".dat", System.Text.Encoding.GetEncoding("shift_jis"))
         Try
             'まずは1行カウンタ
-            cnt1 = 1
+            lineNum = 1
             While f.Peek > -1
                 '一行ずつ読んで　該当部分だけString型のdat変数へ
                 lineData = f.ReadLine
                 ' This is a membership test, so posts come out in file order and a number listed twice
                 ' appears once.
-                If isInclude(resNum, cnt1) Then
+                If isInclude(resNum, lineNum) Then
                     strA = Split(lineData, "<>")
                     ' The first character of the body is dropped. date1 and date1000 lose their last
                     ' two characters, which throws if the field is shorter than two.
-                    dat = dat + ":" + cnt1.ToString + ". &aa2(#008000){" + strA(0) + "} " + strA(2) _
+                    dat = dat + ":" + lineNum.ToString + ". &aa2(#008000){" + strA(0) + "} " + strA(2) _
                         + "|&aa2(c){" + strA(3).Substring(1, strA(3).Length - 1) + "&br()}" + vbNewLine
                     'スレッドリスト用に必要なものだけ抽出
-                    If cnt1 = 1 Then
+                    If lineNum = 1 Then
                         titleStr = strA(4)
                         name1 = strA(0)
                         date1 = strA(2).Substring(0, strA(2).Length - 2)
-                    ElseIf cnt1 = 1000 Then
+                    ElseIf lineNum = 1000 Then
                         date1000 = strA(2).Substring(0, strA(2).Length - 2)
                     End If
                     '抽出レス数をカウント
-                    cnt2 = cnt2 + 1
+                    resCount = resCount + 1
                 End If
                 '行カウントを上げる
-                cnt1 = cnt1 + 1
+                lineNum = lineNum + 1
             End While
         Finally
             f.Close()
@@ -334,11 +334,11 @@ Public Class MainForm
         dat = Replace(dat, "<b>", "")
 
         '>１ &br( --> >１ &br() &br( に置換する
-        Dim cnt4 As Integer
+        Dim anchorNum As Integer
         ' This must run after <br> becomes &br() and &gt; becomes >, since it matches ">N &br()".
         ' The space stops ">1" from matching ">10".
-        For cnt4 = 1 To 1000
-            dat = Replace(dat, ">" + cnt4.ToString + " &br()", ">" + cnt4.ToString + " &br()" + " &br()")
+        For anchorNum = 1 To 1000
+            dat = Replace(dat, ">" + anchorNum.ToString + " &br()", ">" + anchorNum.ToString + " &br()" + " &br()")
         Next
         'リンク文字列を除去
         dat = removeRef(dat)
