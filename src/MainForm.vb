@@ -121,10 +121,10 @@ Public Class MainForm
         Dim resLen(readNum) As Integer
         Dim resLogNum(readNum) As Integer
         'ここで2ちゃんのスレ番号を抽出
-        Dim strA() As String = Split(AddressBox.Text, "/")
+        Dim addressParts() As String = Split(AddressBox.Text, "/")
         ' The thread number is the second-to-last "/" segment, so the address must end in "/",
         ' e.g. ".../1234567890/". CInt throws on a non-number or a value beyond Integer range.
-        Dim threadNum As Integer = CInt(strA(UBound(strA) - 1))
+        Dim threadNum As Integer = CInt(addressParts(UBound(addressParts) - 1))
 
         'datの受け取り、datの行カウンタ、選択レス番号
         Dim dat As New System.IO.StreamReader(pathBox.Text + "\" + threadNum.ToString + ".dat", System.Text.Encoding.GetEncoding("shift_jis"))
@@ -166,15 +166,15 @@ Public Class MainForm
                     End If
                     '1行読み込み
                 End If
-                Dim strB As String = dat.ReadLine
+                Dim lineData As String = dat.ReadLine
                 If (gyou <> 1) And (gyou <> 1000) Then
                     ' Each dat line needs at least four "<>" fields, with the body at index 3, or this
                     ' throws.
-                    Dim strC() As String = Split(strB, "<>")
+                    Dim fields() As String = Split(lineData, "<>")
                     'リンク文字列を除去
-                    strC(3) = removeRef(strC(3))
-                    If checkLog(strC(3), gyou) Then
-                        resLen(sortCounter) = Len(strC(3))
+                    fields(3) = removeRef(fields(3))
+                    If checkLog(fields(3), gyou) Then
+                        resLen(sortCounter) = Len(fields(3))
                         resLogNum(sortCounter) = gyou
                     End If
                 End If
@@ -238,21 +238,21 @@ Public Class MainForm
         'テキストボックスから読んだ文字の改行を取る
         txt = Replace(txt, Environment.NewLine, " ")
         '半角スペース単位で分割
-        Dim strA() As String
-        strA = Split(txt, " ")
+        Dim tokens() As String
+        tokens = Split(txt, " ")
         ' ReDim without Preserve replaces the old list. Val turns "" into 0 and "12abc" into 12. A
         ' 0 never matches a line.
-        ReDim list(UBound(strA))
+        ReDim list(UBound(tokens))
         Dim cnt As Integer
-        For cnt = 0 To UBound(strA)
-            list(cnt) = CInt(Val(strA(cnt)))
+        For cnt = 0 To UBound(tokens)
+            list(cnt) = CInt(Val(tokens(cnt)))
         Next
     End Sub
     '実行ボタンクリック時
     Private Sub ExecuteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExecuteButton.Click
         '初期定義
         Const logMax As Integer = 0
-        Dim strA() As String
+        Dim parts() As String
         Dim lineNum As Integer
         Dim dat, lineData As String
         Dim resCount, threadNum As Integer
@@ -268,8 +268,8 @@ Public Class MainForm
         selectLog(resNum)
         addLog(resNum, 1000)
         'スレッドのURLからスレッド番号を数字で抽出
-        strA = Split(AddressBox.Text, "/")
-        threadNum = CInt(strA(UBound(strA) - 1))
+        parts = Split(AddressBox.Text, "/")
+        threadNum = CInt(parts(UBound(parts) - 1))
         'datを受け取り
         Dim f As New System.IO.StreamReader(pathBox.Text + "\" + threadNum.ToString + ".dat", System.Text.Encoding.GetEncoding("shift_jis"))
         Try
@@ -281,18 +281,18 @@ Public Class MainForm
                 ' This is a membership test, so posts come out in file order and a number listed twice
                 ' appears once.
                 If isInclude(resNum, lineNum) Then
-                    strA = Split(lineData, "<>")
+                    parts = Split(lineData, "<>")
                     ' The first character of the body is dropped. date1 and date1000 lose their last
                     ' two characters, which throws if the field is shorter than two.
-                    dat = dat + ":" + lineNum.ToString + ". &aa2(#008000){" + strA(0) + "} " + strA(2) _
-                        + "|&aa2(c){" + strA(3).Substring(1, strA(3).Length - 1) + "&br()}" + vbNewLine
+                    dat = dat + ":" + lineNum.ToString + ". &aa2(#008000){" + parts(0) + "} " + parts(2) _
+                        + "|&aa2(c){" + parts(3).Substring(1, parts(3).Length - 1) + "&br()}" + vbNewLine
                     'スレッドリスト用に必要なものだけ抽出
                     If lineNum = 1 Then
-                        titleStr = strA(4)
-                        name1 = strA(0)
-                        date1 = strA(2).Substring(0, strA(2).Length - 2)
+                        titleStr = parts(4)
+                        name1 = parts(0)
+                        date1 = parts(2).Substring(0, parts(2).Length - 2)
                     ElseIf lineNum = 1000 Then
-                        date1000 = strA(2).Substring(0, strA(2).Length - 2)
+                        date1000 = parts(2).Substring(0, parts(2).Length - 2)
                     End If
                     '抽出レス数をカウント
                     resCount = resCount + 1
